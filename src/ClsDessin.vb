@@ -355,7 +355,7 @@ Public Class ClsDessin
 
         'arrondi au pas de grille
         xs = (Int(XsYs.X / V.PasDeGrillemm.X) + 1) * V.PasDeGrillemm.X
-        ys = (Int(XsYs.Y / V.PasDeGrillemm.X) + 1) * V.PasDeGrillemm.Y
+        ys = (Int(XsYs.Y / V.PasDeGrillemm.Y) + 1) * V.PasDeGrillemm.Y
 
         ' Past 100 columns no points are drawn at all, which bounds the work when zoomed out. For
         ' example, 300 mm in view at a 2.54 mm step is about 119 columns and shows no grid.

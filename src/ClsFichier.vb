@@ -80,15 +80,15 @@ Public Class ClsFichier
     End Sub
     Function ExtractionNomFichier(ByVal nomlong As String) As String
         Dim i As Integer
-        ' For "C:\a\b.tci" this gives 5, so the name is "b.tci". With no backslash it gives 0 and
-        ' the whole string is returned.
-        i = InStrRev(nomlong, "\")
+        ' For "C:\a\b.tci" (or "/a/b.tci") this gives 5, so the name is "b.tci". With no separator
+        ' it gives 0 and the whole string is returned.
+        i = InStrRev(Replace(nomlong, "/", "\"), "\")
         ExtractionNomFichier = Mid(nomlong, i + 1)
     End Function
     Function ExtractionChemin(ByVal nomlong As String) As String
         Dim i As Integer
-        ' With no backslash the path is empty. Otherwise it keeps the trailing backslash.
-        i = InStrRev(nomlong, "\")
+        ' With no separator the path is empty. Otherwise it keeps the trailing separator.
+        i = InStrRev(Replace(nomlong, "/", "\"), "\")
         ExtractionChemin = Left(nomlong, i)
     End Function
     Public Function LectureEMPOK() As Boolean
@@ -97,7 +97,7 @@ Public Class ClsFichier
         Dim t As Single
         Dim txt As String
         Try
-            fic = "c:\program files\tciempreintes\" & Form1.ComboDossier.Text & "\" & Form1.ComboEmp.Text & ".Emp"
+            fic = CheminComposants & Form1.ComboDossier.Text & "\" & Form1.ComboEmp.Text & ".Emp"
             ' ouverture du fichier
             FileOpen(1, fic, OpenMode.Input)
             Input(1, txt)

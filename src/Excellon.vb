@@ -12,6 +12,7 @@ Module Excellon
     Dim i As Integer
 
     ' ------------ Fait la liste de tous les trous ------------------------------------
+    ReDim ListeTrou(-1)   ' liste vidée à chaque fichier
     For i = 0 To UBound(Liste)
       ' Each distinct hole size is stored once, in order of first appearance.
       If Liste(i).Typ = TypeElement.Trou Then CompareTaille(ListeTrou, i)   ' Cas d'un trou
@@ -53,7 +54,7 @@ Module Excellon
     PrintLine(1, "G05")           ' mode perçage
     PrintLine(1, "M71")           ' mode métrique
     S = ""
-    For i = 0 To UBound(Liste) - 1   ' donne les X, Y des trous
+    For i = 0 To UBound(Liste)   ' donne les X, Y des trous
       If Liste(i).Typ = TypeElement.Trou Then    ' Cas d'un trou
         ss = Tcode(ListeTrou, i)
         ' S starts empty, so the first hole always prints its tool. After that, consecutive holes

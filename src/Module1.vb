@@ -1,10 +1,6 @@
 Module Module1
     'description des composants
-    Public V As New ClsVariables
-    ''' <summary>
-    ''' Created once when the module is first used and shared by all code.
-    ''' </summary>
-    Public Dessin As New ClsDessin
+    Public V As New ClsVariables(New Point(285, 195)) 'feuille de 285 x 195 mm
     Public Selection As New ClsSelection
     Public Fichier As New ClsFichier
     Public Structure StrucCar '*****struct des caractères**********************************
@@ -157,6 +153,11 @@ Module Module1
     Public legrave(4) As StrucCar
     Public lccedille(7) As StrucCar
     Public locirc(13) As StrucCar
+    ''' <summary>
+    ''' Created once when the module is first used and shared by all code. Its constructor fills
+    ''' the glyph tables above, so it stands after them.
+    ''' </summary>
+    Public Dessin As New ClsDessin
     'liste des composants
     Public Liste(-1) As StrucComposant 'liste des composants
     'autres
