@@ -92,13 +92,13 @@ Public Class ClsDessin
                         pastilleR(g, tps(i).O, tps(i).Taille, c)
 
                     Case TypeElement.PastilleO
-                        PastilleO(g, tps(i).O, tps(i).Taille, Liste(i).Angle, c)
+                        PastilleO(g, tps(i).O, tps(i).Taille, tps(i).Angle, c)
 
                     Case TypeElement.PastilleC
                         PastilleC(g, tps(i).O, tps(i).Taille, c)
 
                     Case TypeElement.PastilleRect
-                        PastilleRect(g, tps(i).O, tps(i).Taille, Liste(i).Angle, c)
+                        PastilleRect(g, tps(i).O, tps(i).Taille, tps(i).Angle, c)
 
                     Case TypeElement.Rond
                         Rond(g, tps(i).O, tps(i).Taille, c)

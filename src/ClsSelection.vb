@@ -309,8 +309,8 @@ Public Class ClsSelection
 
                 Case TypeElement.Piste
                     ' Droite means origin O is inside and Gauche means end A is inside. Origin
-                    ' only gives EtirerFin, end only gives EtirerOrigine, both give Deplacer, and
-                    ' neither leaves the track out.
+                    ' only gives EtirerOrigine, end only gives EtirerFin, so the framed end follows
+                    ' the mouse; both give Deplacer, and neither leaves the track out.
                     Droite = X >= HG.X And X <= BD.X And Y >= HG.Y And Y <= BD.Y
                     Gauche = XX >= HG.X And XX <= BD.X And YY >= HG.Y And YY <= BD.Y
                     If Droite And Not Gauche Then Cas = 1
@@ -322,14 +322,14 @@ Public Class ClsSelection
                         Case 1
                             Select Case Liste(i).IdEmp
                                 Case 0
-                                    CopieTPS(i, TypeAction.EtirerFin)
+                                    CopieTPS(i, TypeAction.EtirerOrigine)
                                 Case Else
                                     CopieEmpTps(Liste(i).IdEmp)
                             End Select
                         Case 2
                             Select Case Liste(i).IdEmp
                                 Case 0
-                                    CopieTPS(i, TypeAction.EtirerOrigine)
+                                    CopieTPS(i, TypeAction.EtirerFin)
                                 Case Else
                                     CopieEmpTps(Liste(i).IdEmp)
                             End Select

@@ -23,13 +23,6 @@ Public Class Form1
         ComboPastille.SelectedIndex = 4
         ComboTrou.SelectedIndex = 4
 
-        ' bibliothèque d'empreintes : un dossier par famille
-        If My.Computer.FileSystem.DirectoryExists(CheminComposants) Then
-            For Each d As String In My.Computer.FileSystem.GetDirectories(CheminComposants)
-                ComboDossier.Items.Add(My.Computer.FileSystem.GetName(d))
-            Next
-        End If
-
         V.Zoom = 4
         TailleDessin()
         Titre()
@@ -198,6 +191,18 @@ Public Class Form1
         End If
     End Sub
 
+    ' bibliothèque d'empreintes : un dossier par famille, relue à chaque ouverture de la liste
+    Private Sub ComboDossier_DropDown(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ComboDossier.DropDown
+        ComboDossier.Items.Clear()
+        Try
+            For Each d As String In My.Computer.FileSystem.GetDirectories(CheminComposants)
+                ComboDossier.Items.Add(My.Computer.FileSystem.GetName(d))
+            Next
+        Catch ex As IO.DirectoryNotFoundException
+            ' pas de bibliothèque d'empreintes
+        End Try
+    End Sub
+
     Private Sub ComboDossier_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ComboDossier.SelectedIndexChanged
         ComboEmp.Items.Clear()
         For Each f As String In My.Computer.FileSystem.GetFiles(CheminComposants & ComboDossier.Text, FileIO.SearchOption.SearchTopLevelOnly, "*.Emp")
@@ -206,10 +211,11 @@ Public Class Form1
     End Sub
 
     Private Sub ComboEmp_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ComboEmp.SelectedIndexChanged
-        FinOutil()
+        ChoixOutil(AddressOf Selection.PlacementElementComposite)
         If Fichier.LectureEMPOK() Then
-            ChoixOutil(AddressOf Selection.PlacementElementComposite)
             Selection.CreationComposant()
+        Else
+            FinOutil()
         End If
     End Sub
 
