@@ -4,6 +4,11 @@ Public Class VueTests
     <Fact>
     Sub Demarrage_MontreLaGrilleLesBordsRougesEtLaCroix()
         Sur(Sub()
+                tps = Nothing
+                Using Autre As New Form1
+                    Autre.Show()
+                    Assert.Empty(tps)
+                End Using
                 Depart()
                 Assert.Equal(Color.Red.ToArgb(), Couleur(285, 101))
                 Assert.Equal(Color.Red.ToArgb(), Couleur(101, 195))
