@@ -107,7 +107,7 @@ Partial Class Form1
         Me.MenuStrip1.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.FichierToolStripMenuItem, Me.EditionToolStripMenuItem, Me.AffichageToolStripMenuItem, Me.CoucheCouranteToolStripMenuItem, Me.OutilsToolStripMenuItem})
         Me.MenuStrip1.Location = New System.Drawing.Point(0, 0)
         Me.MenuStrip1.Name = "MenuStrip1"
-        Me.MenuStrip1.Size = New System.Drawing.Size(1184, 24)
+        Me.MenuStrip1.Size = New System.Drawing.Size(1060, 24)
         Me.MenuStrip1.TabIndex = 0
         Me.MenuStrip1.Text = "MenuStrip1"
         '
@@ -463,7 +463,7 @@ Partial Class Form1
         Me.PanelOutils.Dock = System.Windows.Forms.DockStyle.Top
         Me.PanelOutils.Location = New System.Drawing.Point(0, 24)
         Me.PanelOutils.Name = "PanelOutils"
-        Me.PanelOutils.Size = New System.Drawing.Size(1184, 30)
+        Me.PanelOutils.Size = New System.Drawing.Size(1060, 30)
         Me.PanelOutils.TabIndex = 1
         '
         'LabelPiste
@@ -551,7 +551,7 @@ Partial Class Form1
         Me.Panel1.Dock = System.Windows.Forms.DockStyle.Fill
         Me.Panel1.Location = New System.Drawing.Point(0, 54)
         Me.Panel1.Name = "Panel1"
-        Me.Panel1.Size = New System.Drawing.Size(1184, 807)
+        Me.Panel1.Size = New System.Drawing.Size(1060, 706)
         Me.Panel1.TabIndex = 2
         '
         'PictureBox1
@@ -637,7 +637,7 @@ Partial Class Form1
         '
         Me.AutoScaleDimensions = New System.Drawing.SizeF(6.0!, 13.0!)
         Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
-        Me.ClientSize = New System.Drawing.Size(1184, 861)
+        Me.ClientSize = New System.Drawing.Size(1060, 760)
         Me.Controls.Add(Me.Panel1)
         Me.Controls.Add(Me.PanelOutils)
         Me.Controls.Add(Me.MenuStrip1)

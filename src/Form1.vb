@@ -23,6 +23,7 @@ Public Class Form1
         ComboPastille.SelectedIndex = 4
         ComboTrou.SelectedIndex = 4
 
+        ComboDossier_DropDown(Nothing, Nothing)
         Selection.DeSelection() ' tps est vide, et non plus Nothing, dès le départ
         V.Zoom = 4
         TailleDessin()
