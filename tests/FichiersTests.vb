@@ -80,7 +80,7 @@ Public Class FichiersTests
                 Dim Serig As String = IO.File.ReadAllText(Base & "-Serig.gbr")
                 Assert.Contains("%ADD10C,0.500*%", Comp)
                 Assert.Contains("%ADD11C,1.600X0.2*%", Comp)
-                Assert.Contains("G01X10000Y185000D02*" & vbCrLf & "X20000Y185000D01*", Comp.Replace(vbLf, vbCrLf).Replace(vbCr & vbCrLf, vbCrLf))
+                Assert.Contains("G01X10000Y185000D02*" & vbLf & "X20000Y185000D01*", Comp.Replace(vbCr, ""))
                 Assert.Contains("X30000Y155000D03*", Comp)
                 Assert.Contains("X30000Y155000D03*", Soud)
                 Assert.DoesNotContain("X20000Y185000D01*", Soud)
