@@ -459,6 +459,7 @@ Public Class ClsDessin
             p.StartCap = LineCap.Round
             p.EndCap = LineCap.Round
             g.DrawLine(p, pmo.X, pmo.Y, pma.X, pma.Y)
+            p.Dispose()
 
         End With
 
@@ -477,6 +478,7 @@ Public Class ClsDessin
             Dim s As New SolidBrush(c)
 
             g.FillEllipse(s, pmo.X - demilarg, pmo.Y - demilarg, Width, Width)
+            s.Dispose()
 
         End With
 
@@ -1000,6 +1002,7 @@ Public Class ClsDessin
                     ycur = ycur + 1.1 * tp
             End Select
         End If
+        p.Dispose()
     End Sub
 
     ''' <summary>

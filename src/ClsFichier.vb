@@ -74,8 +74,13 @@ Public Class ClsFichier
                 ReDim Preserve Liste(i)
             End While
             FileClose(1)
-        Catch
+        Catch ex As IO.FileNotFoundException
             MsgBox("Fichier Introuvable!", MsgBoxStyle.Exclamation)
+        Catch
+            ' The file is closed, the half-read list dropped and the real error shown.
+            FileClose(1)
+            ReDim Liste(-1)
+            MsgBox(Err.Description, MsgBoxStyle.Exclamation)
         End Try
     End Sub
     Function ExtractionNomFichier(ByVal nomlong As String) As String
@@ -134,6 +139,7 @@ Public Class ClsFichier
             FileClose(1)
             LectureEMPOK = True
         Catch
+            FileClose(1)
             MsgBox(Err.Description, MsgBoxStyle.Exclamation)
             LectureEMPOK = False
             Exit Function

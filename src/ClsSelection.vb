@@ -166,8 +166,9 @@ Public Class ClsSelection
 
     ''' <summary>
     ''' Pads count their origin once, while tracks and text count both ends and so weigh twice.
-    ''' Holes and circles are not counted. Example: a pad at (0,0) and a track from (2,0) to (4,0)
-    ''' give SX = 6, N = 3 and a centre X of 2 before grid rounding.
+    ''' Holes and circles count only when the selection holds nothing else. Example: a pad at
+    ''' (0,0) and a track from (2,0) to (4,0) give SX = 6, N = 3 and a centre X of 2 before grid
+    ''' rounding.
     ''' </summary>
     Private Function Barycentre() As PointF
         Dim C As PointF
@@ -192,6 +193,13 @@ Public Class ClsSelection
                     N += 2
             End Select
         Next
+        If N = 0 Then
+            For i = 0 To UBound(tps)
+                SX += tps(i).O.X
+                Sy += tps(i).O.Y
+            Next
+            N = UBound(tps) + 1
+        End If
 
         ' Rounded to the grid so the pivot itself is a grid point.
         C.X = V.ArrondiGrilleX(SX / N)
@@ -625,12 +633,12 @@ Public Class ClsSelection
         Dim i As Integer
 
         If TPSPlein Then
-            ' Arrays are reference types, so PressePapier now refers to the same array as tps. The
-            ' Action reset below therefore also applies to the clipboard entries, so a paste moves
-            ' elements whole instead of stretching track ends.
-            PressePapier = tps
-            For i = 0 To UBound(tps)
-                tps(i).Action = TypeAction.Deplacer
+            ' The clipboard keeps its own copy, so later changes to the selection leave it as it
+            ' was. Its entries are all marked Deplacer, so a paste moves elements whole instead of
+            ' stretching track ends.
+            PressePapier = tps.Clone()
+            For i = 0 To UBound(PressePapier)
+                PressePapier(i).Action = TypeAction.Deplacer
             Next
             PressePapierPlein = True
             SHG = HG
@@ -658,12 +666,14 @@ Public Class ClsSelection
         G.FillRectangle(Brushes.White, New Rectangle(0, 0, taillex, tailley))
         Dessin.ClipBoard(G)
         My.Computer.Clipboard.SetImage(BoiteDessin)
+        G.Dispose()
     End Sub
 
     Public Sub Coller()
         If PressePapierPlein Then
             DeSelection()
-            tps = PressePapier
+            ' A copy again, so moving the pasted block leaves the clipboard for the next paste.
+            tps = PressePapier.Clone()
             TPSPlein = True
             HG = SHG
             BD = SBD
@@ -802,17 +812,21 @@ Public Class ClsSelection
     End Function
 
     ''' <summary>
-    ''' Works on tps(0) only. An empty text from the dialog leaves the entry unchanged.
+    ''' Works on the valid text entry. An empty text from the dialog leaves the entry unchanged.
     ''' </summary>
     Public Sub EditerTexte()
-        FrmTexte.Texte = tps(0).Texte
-        FrmTexte.Taillemm = tps(0).Taille
+        Dim i As Integer
+        For i = 0 To UBound(tps)
+            If tps(i).Valid And tps(i).Typ = TypeElement.texte Then Exit For
+        Next
+        FrmTexte.Texte = tps(i).Texte
+        FrmTexte.Taillemm = tps(i).Taille
         FrmTexte.ShowDialog()
         If FrmTexte.Texte <> "" Then
-            tps(0).Texte = FrmTexte.Texte
-            tps(0).Taille = FrmTexte.Taillemm
+            tps(i).Texte = FrmTexte.Texte
+            tps(i).Taille = FrmTexte.Taillemm
             ' The width depends on text and size, so A is recomputed.
-            CalculRectangleTexte(tps(0))
+            CalculRectangleTexte(tps(i))
         End If
         Form1.PictureBox1.Update()
     End Sub

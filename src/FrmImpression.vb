@@ -45,7 +45,7 @@ Public Class FrmImpression
         PrintDocument1.DefaultPageSettings.PrinterResolution.X = 600
         PrintDocument1.DefaultPageSettings.PrinterResolution.Y = 600
         PrintDocument1.DefaultPageSettings.Landscape = True
-        PrintDocument1.DefaultPageSettings.Color = False
+        PrintDocument1.DefaultPageSettings.Color = RBCouleur.Checked
 
         ' HasMorePages is never set, so every chosen layer goes on a single page.
         PrintDocument1.Print()
@@ -103,6 +103,7 @@ Public Class FrmImpression
         Pen.EndCap = Drawing2D.LineCap.Round
 
         g.DrawLine(Pen, po.X, po.Y, pa.X, pa.Y)
+        Pen.Dispose()
     End Sub
     ''' <summary>
     ''' Outline circle drawn with a fixed 0.32 mm stroke, whatever the element's own width.
@@ -271,6 +272,8 @@ Public Class FrmImpression
             g.DrawLine(Pen, po.X - ixt, po.Y, po.X + ixt, po.Y)
             g.DrawLine(Pen, po.X, po.Y - ixt, po.X, po.Y + ixt)
         End If
+        Pen.Dispose()
+        Brosse.Dispose()
 
     End Sub
 
@@ -599,7 +602,7 @@ Public Class FrmImpression
                     ycur = ycur + 1.1 * tp
             End Select
         End If
-
+        Stylo.Dispose()
 
     End Sub
     ''' <summary>

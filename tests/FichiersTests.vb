@@ -50,6 +50,12 @@ Public Class FichiersTests
                 Assert.Equal(5, UBound(Liste))
                 Fichier.NomFichier = Temporaire("absent.tci")
                 Assert.Equal("Fichier Introuvable!", Message(Sub() Fichier.Lecture()))
+                IO.File.WriteAllText(Fichier.NomFichier, """TCI 4""" & vbCrLf & "1,1" & vbCrLf & "0,x" & vbCrLf)
+                Message(Sub() Fichier.Lecture())
+                Planche()
+                Fichier.Ecriture()
+                Fichier.Lecture()
+                Assert.Equal(6, UBound(Liste))
             End Sub)
     End Sub
 
@@ -115,11 +121,13 @@ Public Class FichiersTests
                 Planche()
                 For Each Noir As Boolean In {False, True}
                     Dim Apercu As New PreviewPrintController
+                    Dim PageEnCouleur As Boolean
                     Repondre(Sub(d)
                                  Dim Imp As FrmImpression = CType(d, FrmImpression)
                                  Imp.PrintDocument1.PrintController = Apercu
                                  Imp.RBNoir.Checked = Noir
                                  Imp.BTNImprimer.PerformClick()
+                                 PageEnCouleur = Imp.PrintDocument1.DefaultPageSettings.Color
                              End Sub)
                     F.ImprimerToolStripMenuItem.PerformClick()
                     Dim Page As Bitmap = CType(Apercu.GetPreviewPageInfo()(0).Image, Bitmap)
@@ -131,6 +139,7 @@ Public Class FichiersTests
                             If c.A > 0 And c.R < 40 And c.G < 40 And c.B < 40 Then Noirs = True
                         Next
                     Next
+                    Assert.Equal(Not Noir, PageEnCouleur)
                     Assert.Equal(Not Noir, Vert)
                     Assert.Equal(Noir, Noirs)
                 Next

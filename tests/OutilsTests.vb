@@ -103,12 +103,16 @@ Public Class OutilsTests
         Sur(Sub()
                 Dim Dossier As String = IO.Path.Combine(IO.Path.GetTempPath(), "tci-" & Guid.NewGuid().ToString("N"))
                 IO.Directory.CreateDirectory(Dossier & "/c:/program files/tciempreintes/Essai")
+                IO.File.WriteAllText(Dossier & "/c:/program files/tciempreintes/Essai/Abime.Emp", """EMP 4""" & vbCrLf & "1,1" & vbCrLf & "0,x" & vbCrLf)
                 Environment.CurrentDirectory = Dossier
                 Depart()
                 Element(TypeElement.PastilleR, TypeCouche.CompSoud, 0.8, P(20, 20), P(20, 20), 1)
                 Element(TypeElement.Trou, TypeCouche.CompSoud, 0.4, P(20, 20), P(20, 20), 1)
                 Element(TypeElement.PastilleR, TypeCouche.CompSoud, 0.8, P(30, 20), P(30, 20), 2)
                 Fichier.NomFichier = CheminComposants & "Essai\R05.Emp"
+                Evenement(F.ComboDossier, "DropDown")
+                F.ComboDossier.SelectedItem = "Essai"
+                Message(Sub() F.ComboEmp.SelectedItem = "Abime")
                 F.EnregistrerToolStripMenuItem.PerformClick()
                 Depart()
                 Evenement(F.ComboDossier, "DropDown")
