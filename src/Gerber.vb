@@ -31,7 +31,7 @@ Module Gerber
       ' Drops the last four characters of the project file name, its extension, before the layer
       ' suffix is added. A name shorter than four characters gives Left a negative length, and it
       ' throws.
-      Dim nom As String = Microsoft.VisualBasic.Left(Fichier.NomFichier, Len(Fichier.NomFichier) - 4)
+      Dim nom As String = Left(Fichier.NomFichier, Len(Fichier.NomFichier) - 4)
 
       ' Any other face leaves faceserigraphie at its default value and adds no suffix to nom.
       Select Case face
@@ -87,9 +87,6 @@ Module Gerber
       AffectationDcode0(Dpiste, IndexDcode)
       AffectationDcode0(DPastilleR, IndexDcode)
       AffectationDcode0(DPastilleC, IndexDcode)
-
-      ' IndexDcode is an Integer passed to a ByRef Long parameter. VB converts it and copies it
-      ' back after the call, so the increments still reach this counter.
       AffectationDcode90(DPastilleO, IndexDcode)
       AffectationDcode90(DPastilleRect, IndexDcode)
 
@@ -208,8 +205,8 @@ Module Gerber
                         PrintLine(1, "G54" + dcodeprecedent + "*")
                      End If
                      ' Moves to O with the pen up (D02), then draws the track to A with D01.
-                     PrintLine(1, ("G01" + (XoYo(i) + "D02*")))
-                     PrintLine(1, (XaYa(i) + "D01*"))
+                     PrintLine(1, "G01" + XoYo(i) + "D02*")
+                     PrintLine(1, XaYa(i) + "D01*")
 
                   Case TypeElement.PastilleR
                      dcode = Dcode0(DPastilleR, i)
@@ -263,11 +260,6 @@ Module Gerber
                         PrintLine(1, "G54" + dcodeprecedent + "*")
                      End If
 
-                     Dim texte As String = Liste(i).Texte
-                     Dim xm As Single = Liste(i).O.X
-                     Dim ym As Single = Liste(i).O.Y
-                     Dim taille As Single = Liste(i).Taille
-                     Dim angle As TypeAngle = Liste(i).Angle
                      Dim miroir As Boolean
                      ' Only text on the solder layer is mirrored. Text on the layer that goes with
                      ' the silkscreen is drawn as it is.
@@ -278,7 +270,7 @@ Module Gerber
                      End If
 
 
-                     GerberTexte(texte, xm, ym, taille, angle, miroir)
+                     GerberTexte(Liste(i).Texte, Liste(i).O.X, Liste(i).O.Y, Liste(i).Taille, Liste(i).Angle, miroir)
 
 
                End Select
@@ -329,9 +321,7 @@ Module Gerber
       Dim xm As String = Format(Liste(i).O.X * 1000, "#####0")
       Dim ym As Single = (V.Feuille.Y - Liste(i).O.Y) * 1000
       Dim ymf As String = Format(ym, "#####0")
-      Dim xyd As String = "X" + xm + "Y" + ymf
-
-      Return xyd
+      Return "X" + xm + "Y" + ymf
 
    End Function
 
@@ -343,9 +333,7 @@ Module Gerber
       Dim xm As String = Format(Liste(i).A.X * 1000, "#####0")
       Dim ym As Single = (V.Feuille.Y - Liste(i).A.Y) * 1000
       Dim ymf As String = Format(ym, "#####0")
-      Dim xyd As String = "X" + xm + "Y" + ymf
-
-      Return xyd
+      Return "X" + xm + "Y" + ymf
 
    End Function
 
@@ -385,7 +373,7 @@ Module Gerber
    ''' Uses two codes per size, Dcode0 first and then Dcode90. The counter advances by twice the
    ''' number of sizes.
    ''' </summary>
-   Private Sub AffectationDcode90(ByRef tb() As Outils, ByRef code As Long)
+   Private Sub AffectationDcode90(ByRef tb() As Outils, ByRef code As Integer)
       If UBound(tb) = -1 Then
          Exit Sub
       End If
@@ -413,8 +401,7 @@ Module Gerber
       Dim xx As String = Format(xm * 1000, "#####0")
       Dim yy As Single = (V.Feuille.Y - ym) * 1000
       Dim yyf As String = Format(yy, "#####0")
-      Dim xy As String = "X" + xx + "Y" + yyf
-      Return xy
+      Return "X" + xx + "Y" + yyf
    End Function
 
    ''' <summary>
@@ -422,7 +409,7 @@ Module Gerber
    ''' yo). It then moves xo and yo on to the next character, 1.1×tm along the text direction.
    ''' </summary>
    Private Sub GerberCaractere(ByVal caractere() As StrucCar, ByRef xo As Single, ByRef yo As Single, ByVal tm As Single, ByVal angle As TypeAngle, ByVal miroir As Boolean)
-      Dim i As Integer, dd As Single
+      Dim i As Integer
       Dim x1 As Single, x2 As Single, y1 As Single, y2 As Single, xoo As Single, yoo As Single
 
       ' A mirrored glyph is reflected inside a cell 0.8×tm wide. For example, with tm 2, a stroke
@@ -433,7 +420,6 @@ Module Gerber
                xoo = xo
                yoo = yo
                For i = 0 To UBound(caractere)
-                  dd = tm / 6
                   x1 = ((0.8 - caractere(i).xo) * tm) + xoo
                   y1 = (caractere(i).yo * tm) + yoo
                   x2 = ((0.8 - caractere(i).xa) * tm) + xoo
@@ -449,7 +435,6 @@ Module Gerber
                yoo = yo - 1.1 * tm
 
                For i = 0 To UBound(caractere)
-                  dd = tm / 6
                   x1 = (caractere(i).yo * tm) + xoo
                   y1 = (caractere(i).xo * tm) + yoo
                   x2 = (caractere(i).ya * tm) + xoo
@@ -465,7 +450,6 @@ Module Gerber
                yoo = yo
 
                For i = 0 To UBound(caractere)
-                  dd = tm / 6
                   x1 = (caractere(i).xo * tm) + xoo
                   y1 = (-caractere(i).yo * tm) + yoo
                   x2 = (caractere(i).xa * tm) + xoo
@@ -481,7 +465,6 @@ Module Gerber
                yoo = yo
 
                For i = 0 To UBound(caractere)
-                  dd = tm / 6
                   x1 = ((0.9 - caractere(i).yo) * tm) + xoo
                   y1 = ((0.8 - caractere(i).xo) * tm) + yoo
                   x2 = ((0.9 - caractere(i).ya) * tm) + xoo
@@ -503,7 +486,6 @@ Module Gerber
                yoo = yo
 
                For i = 0 To UBound(caractere)
-                  dd = tm / 6
                   x1 = (caractere(i).xo * tm) + xoo
                   y1 = (caractere(i).yo * tm) + yoo
                   x2 = (caractere(i).xa * tm) + xoo
@@ -519,7 +501,6 @@ Module Gerber
                yoo = yo - 1.1 * tm
 
                For i = 0 To UBound(caractere)
-                  dd = tm / 6
                   x1 = (caractere(i).yo * tm) + xoo
                   y1 = ((0.8 - caractere(i).xo) * tm) + yoo
                   x2 = (caractere(i).ya * tm) + xoo
@@ -535,7 +516,6 @@ Module Gerber
                yoo = yo
 
                For i = 0 To UBound(caractere)
-                  dd = tm / 6
                   x1 = ((0.8 - caractere(i).xo) * tm) + xoo
                   y1 = (-caractere(i).yo * tm) + yoo
                   x2 = ((0.8 - caractere(i).xa) * tm) + xoo
@@ -551,7 +531,6 @@ Module Gerber
                yoo = yo
 
                For i = 0 To UBound(caractere)
-                  dd = tm / 6
                   x1 = ((0.9 - caractere(i).yo) * tm) + xoo
                   y1 = (caractere(i).xo * tm) + yoo
                   x2 = ((0.9 - caractere(i).ya) * tm) + xoo
