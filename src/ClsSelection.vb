@@ -73,18 +73,17 @@ Public Class ClsSelection
     Private DerniereOrigine As PointF
     Public Sub Deplacer(ByVal mcur As PointF, ByVal init As Boolean)
         Dim DeltaCurseur As PointF
-        Dim Differentiel As Object
+        Dim NouvelleOrigine As PointF
         Dim i As Integer
-        Dim Valeur As TypeElement
         If init Then
             ' The anchor is grid-snapped, and each later call moves by the difference between
             ' snapped cursor positions, so elements always shift by whole grid steps.
             DerniereOrigine = V.PointDeGrilleProche(mcur)
         Else
             If DeplacementEnCours Then
-                Differentiel = V.PointDeGrilleProche(mcur)
-                DeltaCurseur.X = Differentiel.X - DerniereOrigine.X
-                DeltaCurseur.Y = Differentiel.Y - DerniereOrigine.Y
+                NouvelleOrigine = V.PointDeGrilleProche(mcur)
+                DeltaCurseur.X = NouvelleOrigine.X - DerniereOrigine.X
+                DeltaCurseur.Y = NouvelleOrigine.Y - DerniereOrigine.Y
 
                 ' HG and BD follow the selection so ClicDedans keeps hitting the moved elements.
                 If TPSPlein Then
@@ -96,8 +95,7 @@ Public Class ClsSelection
                         ' Only valid entries move, so entries hidden by ValidationSuccessive stay
                         ' where they are.
                         If tps(i).Valid Then
-                            Valeur = tps(i).Typ
-                            If Valeur = TypeElement.Piste Then
+                            If tps(i).Typ = TypeElement.Piste Then
                                 ' EtirerFin moves only A and EtirerOrigine moves only O, so the
                                 ' other end of the track stays fixed.
                                 Select Case tps(i).Action
@@ -123,7 +121,7 @@ Public Class ClsSelection
                     Next
                 End If
 
-                DerniereOrigine = Differentiel
+                DerniereOrigine = NouvelleOrigine
             End If
         End If
     End Sub
@@ -211,7 +209,6 @@ Public Class ClsSelection
     Public Sub MiroirHorizontal()
         If TPSPlein Then
             Dim C As PointF
-            C = New PointF
             C = Barycentre()
             Dim i As Integer
             Dim t As Single
@@ -234,7 +231,6 @@ Public Class ClsSelection
     Public Sub MiroirVertical()
         If TPSPlein Then
             Dim C As PointF
-            C = New PointF
             C = Barycentre()
             Dim i As Integer
             Dim t As Single
@@ -252,8 +248,8 @@ Public Class ClsSelection
     End Sub
 
     Public Sub Selection()
-        Dim Droite As Boolean
-        Dim Gauche As Boolean
+        Dim OrigineDedans As Boolean
+        Dim FinDedans As Boolean
         Dim DX As Single
         Dim Cas As Integer
 
@@ -316,15 +312,14 @@ Public Class ClsSelection
                     End If
 
                 Case TypeElement.Piste
-                    ' Droite means origin O is inside and Gauche means end A is inside. Origin
-                    ' only gives EtirerOrigine, end only gives EtirerFin, so the framed end follows
-                    ' the mouse; both give Deplacer, and neither leaves the track out.
-                    Droite = X >= HG.X And X <= BD.X And Y >= HG.Y And Y <= BD.Y
-                    Gauche = XX >= HG.X And XX <= BD.X And YY >= HG.Y And YY <= BD.Y
-                    If Droite And Not Gauche Then Cas = 1
-                    If Not Droite And Gauche Then Cas = 2
-                    If Droite And Gauche Then Cas = 3
-                    If Not Droite And Not Gauche Then Cas = 4
+                    ' Origin only gives EtirerOrigine, end only gives EtirerFin, so the framed end
+                    ' follows the mouse; both give Deplacer, and neither leaves the track out.
+                    OrigineDedans = X >= HG.X And X <= BD.X And Y >= HG.Y And Y <= BD.Y
+                    FinDedans = XX >= HG.X And XX <= BD.X And YY >= HG.Y And YY <= BD.Y
+                    If OrigineDedans And Not FinDedans Then Cas = 1
+                    If Not OrigineDedans And FinDedans Then Cas = 2
+                    If OrigineDedans And FinDedans Then Cas = 3
+                    If Not OrigineDedans And Not FinDedans Then Cas = 4
 
                     Select Case Cas
                         Case 1
@@ -362,8 +357,8 @@ Public Class ClsSelection
                     Continue For
             End Select
 
-            Droite = X >= HG.X And X <= BD.X And Y >= HG.Y And Y <= BD.Y
-            If Droite Then
+            OrigineDedans = X >= HG.X And X <= BD.X And Y >= HG.Y And Y <= BD.Y
+            If OrigineDedans Then
                 Select Case Liste(i).IdEmp
                     Case 0
                         CopieTPS(i, TypeAction.Deplacer)
@@ -474,14 +469,11 @@ Public Class ClsSelection
     ''' </summary>
     Private Function TestClick(ByVal xom As Single, ByVal yom As Single, ByVal xam As Single, ByVal yam As Single) As Clic
         Dim DroiteCoinHautGauche As Boolean
-        Dim BasDroiteCoinHautGauche As Boolean
         Dim DroiteCoinBasDroit As Boolean
         Dim BasDroiteCoinBasDroit As Boolean
 
         Dim GaucheCoinHautGauche As Boolean
         Dim HautGaucheCoinHautGauche As Boolean
-        Dim GaucheCoinBasDroit As Boolean
-        Dim HautGaucheCoinBasDroit As Boolean
         Dim Z As Single
 
         If xam < xom Then
@@ -579,7 +571,7 @@ Public Class ClsSelection
         End If
     End Sub
 
-    Private Sub CopieTPS(ByVal i As Integer, ByVal action As Integer)
+    Private Sub CopieTPS(ByVal i As Integer, ByVal action As TypeAction)
         Dim N As Integer
 
         ' On an empty tps (UBound -1) this gives index 0. Ptr records the Liste index used for
