@@ -305,18 +305,18 @@ Public Class ClsDessin
         g.DrawLine(Pens.WhiteSmoke, moDp.X, moDp.Y, maDp.X, maDp.Y)
         g.DrawLine(Pens.WhiteSmoke, moHp.X, moHp.Y, maHp.X, maHp.Y)
 
-        ' The red right and bottom edges, at x = 285 and y = 195 mm, are drawn only while the
-        ' picture box is wider than V.TailleI.X.
+        ' The red right and bottom edges of the sheet are drawn only while the picture box is wider
+        ' than V.TailleI.X.
         If Form1.PictureBox1.Width - V.TailleI.X > 0 Then
 
             'bord du cadre en rouge
-            Dim moCadre As Point = V.PixelP(New PointF(0, 195))
-            Dim maCadre As Point = V.PixelP(New PointF(285, 195))
+            Dim moCadre As Point = V.PixelP(New PointF(0, V.Feuille.Y))
+            Dim maCadre As Point = V.PixelP(New PointF(V.Feuille.X, V.Feuille.Y))
             g.DrawLine(Pens.Red, moCadre.X, moCadre.Y, maCadre.X, maCadre.Y)
 
             'bord du cadre en rouge
-            moCadre = V.PixelP(New PointF(285, 0))
-            maCadre = V.PixelP(New PointF(285, 195))
+            moCadre = V.PixelP(New PointF(V.Feuille.X, 0))
+            maCadre = V.PixelP(New PointF(V.Feuille.X, V.Feuille.Y))
             g.DrawLine(Pens.Red, moCadre.X, moCadre.Y, maCadre.X, maCadre.Y)
 
         End If
@@ -341,12 +341,11 @@ Public Class ClsDessin
 
         'largeur et longueur de la zone de travail en mm
         Dim Long_Haut As PointF
-        ' This local Point hides the form's PictureBox1 inside this method. It holds the control's
-        ' size in pixels, which is converted to mm below.
-        Dim PictureBox1 As Point
-        PictureBox1.X = Form1.PictureBox1.Width
-        PictureBox1.Y = Form1.PictureBox1.Height
-        Long_Haut = V.mmI(PictureBox1)
+        ' The size of the drawing area in pixels, converted to mm below.
+        Dim TailleZone As Point
+        TailleZone.X = Form1.PictureBox1.Width
+        TailleZone.Y = Form1.PictureBox1.Height
+        Long_Haut = V.mmI(TailleZone)
 
         'angle inferieur droit de la z_t
         Dim XsYs As PointF
@@ -431,7 +430,7 @@ Public Class ClsDessin
 
             'convertir en pixels
             Dim pmo As Point = .PixelP(mo)
-            Dim p As New Pen(c, V.LargeurTraitPixel(0.32))
+            Dim p As New Pen(c, V.LargeurTraitPixel(EpaisseurRond))
             Dim width As Integer = .LargeurTraitPixel(rayonmm) * 2
             ' The bounding square starts half a width left of and above the centre, so the circle
             ' is centred on pmo: a 14-pixel width starts 7 pixels off.
@@ -890,9 +889,9 @@ Public Class ClsDessin
         ' The stroke width is a sixth of the character size, assigned to an Integer so it is
         ' rounded to a whole pixel: tp = 30 gives 5 and tp = 20 gives 3. A tp of 3 or less rounds
         ' to 0, and the next line lifts that to 1 so the pen never has zero width.
-        Dim interligne As Integer = tp / 6
-        If interligne = 0 Then interligne = 1
-        Dim p As New Pen(c, interligne)
+        Dim Epaisseur As Integer = tp / 6
+        If Epaisseur = 0 Then Epaisseur = 1
+        Dim p As New Pen(c, Epaisseur)
         p.StartCap = LineCap.Round
         p.EndCap = LineCap.Round
         ' Mirrored text is drawn back to front: Texte has already reversed the string, and each
@@ -908,7 +907,7 @@ Public Class ClsDessin
                         Dim yo As Integer = caractere(i).yo * tp + ycur
                         Dim xa As Integer = (0.8 - caractere(i).xa) * tp + xcur
                         Dim ya As Integer = caractere(i).ya * tp + ycur
-                        If Not ((xo = xa) Or (yo = ya)) And tp < 40 Then interligne = interligne * 0.75
+                        If Not ((xo = xa) Or (yo = ya)) And tp < 40 Then Epaisseur = Epaisseur * 0.75
                         g.DrawLine(p, xo, yo, xa, ya)
                     Next
                     xcur = xcur + 1.1 * tp
@@ -922,7 +921,7 @@ Public Class ClsDessin
                         Dim yo As Integer = caractere(i).xo * tp + ycur
                         Dim xa As Integer = caractere(i).ya * tp + xcur
                         Dim ya As Integer = caractere(i).xa * tp + ycur
-                        If Not ((xo = xa) Or (yo = ya)) And tp < 40 Then interligne = interligne * 0.75
+                        If Not ((xo = xa) Or (yo = ya)) And tp < 40 Then Epaisseur = Epaisseur * 0.75
                         g.DrawLine(p, xo, yo, xa, ya)
                     Next
                 ' Only the y coordinates are negated here, so the glyph is turned upside down but
@@ -935,7 +934,7 @@ Public Class ClsDessin
                         Dim yo As Integer = -caractere(i).yo * tp + ycur
                         Dim xa As Integer = caractere(i).xa * tp + xcur
                         Dim ya As Integer = -caractere(i).ya * tp + ycur
-                        If Not ((xo = xa) Or (yo = ya)) And tp < 40 Then interligne = interligne * 0.75
+                        If Not ((xo = xa) Or (yo = ya)) And tp < 40 Then Epaisseur = Epaisseur * 0.75
                         g.DrawLine(p, xo, yo, xa, ya)
                     Next
                 ' 0.9 and 0.8 are the cell height and width, so both axes are flipped inside the
@@ -947,7 +946,7 @@ Public Class ClsDessin
                         Dim yo As Integer = (0.8 - caractere(i).xo) * tp + ycur
                         Dim xa As Integer = (0.9 - caractere(i).ya) * tp + xcur
                         Dim ya As Integer = (0.8 - caractere(i).xa) * tp + ycur
-                        If Not ((xo = xa) Or (yo = ya)) And tp < 40 Then interligne = interligne * 0.75
+                        If Not ((xo = xa) Or (yo = ya)) And tp < 40 Then Epaisseur = Epaisseur * 0.75
                         g.DrawLine(p, xo, yo, xa, ya)
                     Next
             End Select
@@ -962,7 +961,7 @@ Public Class ClsDessin
                         Dim yo As Integer = caractere(i).yo * tp + ycur
                         Dim xa As Integer = caractere(i).xa * tp + xcur
                         Dim ya As Integer = caractere(i).ya * tp + ycur
-                        If Not ((xo = xa) Or (yo = ya)) And tp < 40 Then interligne = interligne * 0.75
+                        If Not ((xo = xa) Or (yo = ya)) And tp < 40 Then Epaisseur = Epaisseur * 0.75
                         g.DrawLine(p, xo, yo, xa, ya)
                     Next
                     ' The advance is 1.1 times the size, which leaves a gap of 0.3 after the
@@ -976,7 +975,7 @@ Public Class ClsDessin
                         Dim yo As Integer = -caractere(i).xo * tp + ycur
                         Dim xa As Integer = caractere(i).ya * tp + xcur
                         Dim ya As Integer = -caractere(i).xa * tp + ycur
-                        If Not ((xo = xa) Or (yo = ya)) And tp < 40 Then interligne = interligne * 0.75
+                        If Not ((xo = xa) Or (yo = ya)) And tp < 40 Then Epaisseur = Epaisseur * 0.75
                         g.DrawLine(p, xo, yo, xa, ya)
                     Next
                     ycur = ycur - 1.1 * tp
@@ -986,7 +985,7 @@ Public Class ClsDessin
                         Dim yo As Integer = -caractere(i).yo * tp + ycur
                         Dim xa As Integer = -caractere(i).xa * tp + xcur
                         Dim ya As Integer = -caractere(i).ya * tp + ycur
-                        If Not ((xo = xa) Or (yo = ya)) And tp < 40 Then interligne = interligne * 0.75
+                        If Not ((xo = xa) Or (yo = ya)) And tp < 40 Then Epaisseur = Epaisseur * 0.75
                         g.DrawLine(p, xo, yo, xa, ya)
                     Next
                     xcur = xcur - 1.1 * tp
@@ -996,7 +995,7 @@ Public Class ClsDessin
                         Dim yo As Integer = caractere(i).xo * tp + ycur
                         Dim xa As Integer = -caractere(i).ya * tp + xcur
                         Dim ya As Integer = caractere(i).xa * tp + ycur
-                        If Not ((xo = xa) Or (yo = ya)) And tp < 40 Then interligne = interligne * 0.75
+                        If Not ((xo = xa) Or (yo = ya)) And tp < 40 Then Epaisseur = Epaisseur * 0.75
                         g.DrawLine(p, xo, yo, xa, ya)
                     Next
                     ycur = ycur + 1.1 * tp
