@@ -32,7 +32,7 @@ Partial Class FrmImpression
         Me.CBSoudure = New System.Windows.Forms.CheckBox()
         Me.CBSerig = New System.Windows.Forms.CheckBox()
         Me.CBPercage = New System.Windows.Forms.CheckBox()
-        Me.RBCroix = New System.Windows.Forms.CheckBox()
+        Me.CBCroix = New System.Windows.Forms.CheckBox()
         Me.GroupBox1.SuspendLayout()
         Me.SuspendLayout()
         '
@@ -160,17 +160,17 @@ Partial Class FrmImpression
         Me.CBPercage.Text = "Plan de perçage"
         Me.CBPercage.UseVisualStyleBackColor = True
         '
-        'RBCroix
+        'CBCroix
         '
-        Me.RBCroix.AutoSize = True
-        Me.RBCroix.Checked = True
-        Me.RBCroix.CheckState = System.Windows.Forms.CheckState.Checked
-        Me.RBCroix.Location = New System.Drawing.Point(40, 254)
-        Me.RBCroix.Name = "RBCroix"
-        Me.RBCroix.Size = New System.Drawing.Size(155, 17)
-        Me.RBCroix.TabIndex = 10
-        Me.RBCroix.Text = "Croix de centrage des trous"
-        Me.RBCroix.UseVisualStyleBackColor = True
+        Me.CBCroix.AutoSize = True
+        Me.CBCroix.Checked = True
+        Me.CBCroix.CheckState = System.Windows.Forms.CheckState.Checked
+        Me.CBCroix.Location = New System.Drawing.Point(40, 254)
+        Me.CBCroix.Name = "CBCroix"
+        Me.CBCroix.Size = New System.Drawing.Size(155, 17)
+        Me.CBCroix.TabIndex = 10
+        Me.CBCroix.Text = "Croix de centrage des trous"
+        Me.CBCroix.UseVisualStyleBackColor = True
         '
         'FrmImpression
         '
@@ -179,7 +179,7 @@ Partial Class FrmImpression
         Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
         Me.CancelButton = Me.BTNAnnuler
         Me.ClientSize = New System.Drawing.Size(232, 323)
-        Me.Controls.Add(Me.RBCroix)
+        Me.Controls.Add(Me.CBCroix)
         Me.Controls.Add(Me.CBPercage)
         Me.Controls.Add(Me.CBSerig)
         Me.Controls.Add(Me.CBSoudure)
@@ -215,5 +215,5 @@ Partial Class FrmImpression
     Friend WithEvents CBSoudure As System.Windows.Forms.CheckBox
     Friend WithEvents CBSerig As System.Windows.Forms.CheckBox
     Friend WithEvents CBPercage As System.Windows.Forms.CheckBox
-    Friend WithEvents RBCroix As System.Windows.Forms.CheckBox
+    Friend WithEvents CBCroix As System.Windows.Forms.CheckBox
 End Class

@@ -2,10 +2,9 @@ Option Explicit On
 
 'méthode utilisée pour l'impression : on dessine dans la page
 Imports System.Drawing.Printing
-Imports System.Drawing.Imaging
 Public Class FrmImpression
     ''' <summary>
-    ''' Colour used by the copper, pad and silkscreen layers when black printing is chosen.
+    ''' Colour used by the copper, pad, silkscreen and hole layers when black printing is chosen.
     ''' </summary>
     Private Noir As Color = Color.Black
 
@@ -15,14 +14,14 @@ Public Class FrmImpression
         Dim nbimp As Integer
 
         ' Count - 1 is the last valid index, so -1 means no printer is installed.
-        Dim ppp As Integer = PrinterSettings.InstalledPrinters.Count - 1
+        Dim DerniereImprimante As Integer = PrinterSettings.InstalledPrinters.Count - 1
 
-        If ppp = -1 Then
+        If DerniereImprimante = -1 Then
             MsgBox("Pas d'imprimante installée !")
             Exit Sub
         End If
 
-        For nbimp = 0 To ppp
+        For nbimp = 0 To DerniereImprimante
             PrinterName = PrinterSettings.InstalledPrinters.Item(nbimp)
             ComboBox1.Items.Add(PrinterName)
         Next
@@ -114,7 +113,7 @@ Public Class FrmImpression
         Dim po As PointF
         po = PointImprimante(mo)
 
-        Stylo = New Pen(c, LargeurTraitImprimante(0.32))
+        Stylo = New Pen(c, LargeurTraitImprimante(EpaisseurRond))
 
         ' Assigning to Integer rounds the diameter to whole units. A 1 mm radius gives 7.87,
         ' stored as 8, with an offset of 4.
@@ -265,7 +264,7 @@ Public Class FrmImpression
         g.FillEllipse(Brosse, c1.X, c1.Y, Rayon, Rayon)
         g.DrawEllipse(Pen, c1.X, c1.Y, Rayon, Rayon)
 
-        If RBCroix.Checked Then
+        If CBCroix.Checked Then
             ' The cross arms reach 1.5 times Offset from the centre, so they stick out past the
             ' hole edge.
             Dim ixt As Single = Offset * 1.5
@@ -786,14 +785,13 @@ Public Class FrmImpression
     Private Sub ImpressionTrous(ByVal g As Graphics)
         Dim i As Integer
         Dim c As Color
-        Dim couleurNoire As Color = Color.Black
 
         If UBound(Liste) = -1 Then Exit Sub
 
         If RBCouleur.Checked Then
             c = CouleurTrou
         Else
-            c = couleurNoire
+            c = Noir
         End If
 
         ' c colours only the outline and the cross; the fill is always white.
