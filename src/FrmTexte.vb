@@ -4,7 +4,7 @@ Public Class FrmTexte
     Public Texte As String
     Public PasInc As Integer
 
-    Private Sub FrmTexte2_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub FrmTexte_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
         ComboTaille.Text = ComboTaille.Items(2)
         ' -1 means no automatic numbering.
