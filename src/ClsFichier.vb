@@ -11,22 +11,20 @@ Public Class ClsFichier
         If UBound(Liste) = -1 Then Exit Sub
         Extension = UCase(Right(NomFichier, 3))
         FileOpen(1, NomFichier, OpenMode.Output)
-        With Me
-            Select Case Extension
-                Case "TCI"
-                    WriteLine(1, EnteteTCI4)
-                Case "EMP"
-                    WriteLine(1, EnteteEMP4)
-            End Select
-            WriteLine(1, V.PasDeGrillemm.X, V.PasDeGrillemm.Y)
-            For i = 0 To UBound(Liste)
-                ' Elements of type Aucun are not saved.
-                If Liste(i).Typ <> TypeElement.Aucun Then
-                    If Liste(i).Texte Is Nothing Then Liste(i).Texte = ""
-                    WriteLine(1, Liste(i).IdEmp, Liste(i).Typ, Liste(i).Couche, Liste(i).Taille, Liste(i).O.X, Liste(i).O.Y, Liste(i).A.X, Liste(i).A.Y, Liste(i).Texte, Liste(i).Angle)
-                End If
-            Next i
-        End With
+        Select Case Extension
+            Case "TCI"
+                WriteLine(1, EnteteTCI4)
+            Case "EMP"
+                WriteLine(1, EnteteEMP4)
+        End Select
+        WriteLine(1, V.PasDeGrillemm.X, V.PasDeGrillemm.Y)
+        For i = 0 To UBound(Liste)
+            ' Elements of type Aucun are not saved.
+            If Liste(i).Typ <> TypeElement.Aucun Then
+                If Liste(i).Texte Is Nothing Then Liste(i).Texte = ""
+                WriteLine(1, Liste(i).IdEmp, Liste(i).Typ, Liste(i).Couche, Liste(i).Taille, Liste(i).O.X, Liste(i).O.Y, Liste(i).A.X, Liste(i).A.Y, Liste(i).Texte, Liste(i).Angle)
+            End If
+        Next i
         FileClose(1)
         SauvegardeAFaire = False
     End Sub
