@@ -36,9 +36,9 @@ Module Module1
     Public Enum TypeElement 'type d'élément
         Aucun = 0
         Piste = 1
-        PastilleR = 4 'pastilles carrée 
-        PastilleC = 5 'pastilles ronde 
-        PastilleO = 6 'pastilles octo
+        PastilleR = 4 'pastilles ronde
+        PastilleC = 5 'pastilles carrée
+        PastilleO = 6 'pastilles ovale
         PastilleRect = 7 'pastilles rectangulaire
         Trou = 8 'trou
         Rond = 9 'rond mécanique
