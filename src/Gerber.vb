@@ -24,7 +24,7 @@ Module Gerber
 
       Dim IndexDcode As Integer
       Dim dcode As String
-      Dim dcodededoublefaceserigraphie As String
+      Dim dcodecercle As String
 
       Dim faceserigraphie As TypeCouche
 
@@ -90,11 +90,11 @@ Module Gerber
       AffectationDcode90(DPastilleO, IndexDcode)
       AffectationDcode90(DPastilleRect, IndexDcode)
 
-      dcodededoublefaceserigraphie = ""
+      dcodecercle = ""
       ' All circles share one D-code, whatever their size. It is taken after the pad codes and
       ' before the text codes.
       If existecercle = True Then
-         dcodededoublefaceserigraphie = "D" + LTrim(CStr(IndexDcode))
+         dcodecercle = "D" + LTrim(CStr(IndexDcode))
          IndexDcode += 1
       End If
       AffectationDcode0(Dtexte, IndexDcode)
@@ -174,7 +174,7 @@ Module Gerber
       If existecercle = True Then
          PrintLine(1, "G04 définition de l'ouverture pour les cercles *")
          ' The circle outline is stroked with a fixed 0.150 mm round aperture.
-         PrintLine(1, "%AD" + dcodededoublefaceserigraphie + "C,0.150*%")
+         PrintLine(1, "%AD" + dcodecercle + "C,0.150*%")
       End If
 
       If UBound(Dtexte) > -1 Then
@@ -235,7 +235,7 @@ Module Gerber
                      Flash(dcodeprecedent, dcode, i)
 
                   Case TypeElement.Rond
-                     dcode = dcodededoublefaceserigraphie
+                     dcode = dcodecercle
                      If dcodeprecedent <> dcode Then
                         dcodeprecedent = dcode
                         PrintLine(1, "G54" + dcodeprecedent + "*")
